@@ -76,3 +76,54 @@ Public Enum PieceLocations
     LD
     DC
 End Enum
+
+''' <summary>
+''' The stickers a swipe can start or end on: the front face, then the right face, row by row
+''' from the top.
+''' </summary>
+Public Enum FaceLocations
+    FUL
+    FU
+    FUR
+    FL
+    FC
+    FR
+    FDL
+    FD
+    FDR
+
+    RUF
+    RU
+    RUB
+    RF
+    RC
+    RB
+    RDF
+    RD
+    RDB
+End Enum
+
+''' <summary>
+''' The scramble moves, numbered 0 to 17: a clockwise, an anticlockwise and a half turn of each
+''' outer face.
+''' </summary>
+Public Enum Notations
+    F
+    F_prime
+    F2
+    R
+    R_prime
+    R2
+    B
+    B_prime
+    B2
+    L
+    L_prime
+    L2
+    U
+    U_prime
+    U2
+    D
+    D_prime
+    D2
+End Enum
