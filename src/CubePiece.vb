@@ -20,7 +20,7 @@ Public Class CubePiece
     Private axisAngleRtn3D As AxisAngleRotation3D
     Private dblAnimation As DoubleAnimation
     Private rotateTx3D As RotateTransform3D
-    Private tx3dGroup As Transform3DGroup
+    Private tx3dGroup As New Transform3DGroup
     Private Const ROTATION_TIME As Double = 200   ' rotation time in milliseconds
     '***************************************************************************
 
