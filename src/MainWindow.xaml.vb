@@ -31,6 +31,10 @@ Class MainWindow
         Me.DragMove()
     End Sub
     '- - - - - - - - - - - - - - - - - - - - - - - - - - - - -
+    Private Sub MainWindow_PreviewMouseDown(sender As Object, e As MouseButtonEventArgs) Handles MyBase.PreviewMouseDown
+        ' Every press starts a new gesture; the window sees it before a sticker can set path_1.
+        path_1 = Nothing
+    End Sub
     Private Sub Paths_PreviewMouseLeftButtonDown(sender As Object, e As MouseButtonEventArgs)
         ' This remembers the sticker where the drag began. Both mouse buttons share path_1 and
         ' path_2.
@@ -38,8 +42,9 @@ Class MainWindow
     End Sub
     Private Sub Paths_PreviewMouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs)
         path_2 = DirectCast(sender, System.Windows.Shapes.Path)
-        ' Pressing and releasing on the same sticker is a click, not a swipe, so no layer turns.
-        If path_1 IsNot path_2 Then
+        ' Pressing and releasing on the same sticker is a click, not a swipe, so no layer turns;
+        ' a press that began off the stickers turns nothing either.
+        If path_1 IsNot Nothing AndAlso path_1 IsNot path_2 Then
             mouseSwipe.RotateLayer(path_1, path_2)
         End If
     End Sub
@@ -49,7 +54,7 @@ Class MainWindow
     Private Sub Paths_PreviewMouseRightButtonUp(sender As Object, e As MouseButtonEventArgs)
         path_2 = DirectCast(sender, System.Windows.Shapes.Path)
         ' As with the left button, a press and release on one sticker turns nothing.
-        If path_1 IsNot path_2 Then
+        If path_1 IsNot Nothing AndAlso path_1 IsNot path_2 Then
             mouseSwipe.RotateCube(path_1, path_2)
         End If
     End Sub
