@@ -92,7 +92,7 @@ Public Class Scrambler
     ''' scramble starts from its first move.
     ''' </summary>
     Private Sub Timer_Tick(sender As Object, e As EventArgs)
-        If index < 19 Then
+        If index < scramble.Count Then
             RotateCubePieces(index)
             index += 1
         Else
