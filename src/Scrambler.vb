@@ -57,31 +57,31 @@ Public Class Scrambler
     Private Sub AddToScramble()
         ' Upper bound is exclusive, so this is 0 to 17, read as a Notations value by its
         ' underlying integer.
-        Dim rnd1 As Integer = rnd.Next(0, 18)
-        Dim itm As String = System.Enum.GetName(GetType(Notations), rnd1)
+        Dim moveNumber As Integer = rnd.Next(0, 18)
+        Dim newMove As String = System.Enum.GetName(GetType(Notations), moveNumber)
 
         If scramble.Count > 0 Then
             Dim lastMove As String = scramble(scramble.Count - 1).ToString
             ' Face match uses the capital letter in the move name; String.Contains is
             ' case-sensitive, so the lowercase "_prime" suffix never matches a face letter.
-            If itm.Contains("F") AndAlso lastMove.Contains("F") Then
+            If newMove.Contains("F") AndAlso lastMove.Contains("F") Then
                 AddToScramble()
-            ElseIf itm.Contains("R") AndAlso lastMove.Contains("R") Then
+            ElseIf newMove.Contains("R") AndAlso lastMove.Contains("R") Then
                 AddToScramble()
-            ElseIf itm.Contains("B") AndAlso lastMove.Contains("B") Then
+            ElseIf newMove.Contains("B") AndAlso lastMove.Contains("B") Then
                 AddToScramble()
-            ElseIf itm.Contains("L") AndAlso lastMove.Contains("L") Then
+            ElseIf newMove.Contains("L") AndAlso lastMove.Contains("L") Then
                 AddToScramble()
-            ElseIf itm.Contains("U") AndAlso lastMove.Contains("U") Then
+            ElseIf newMove.Contains("U") AndAlso lastMove.Contains("U") Then
                 AddToScramble()
-            ElseIf itm.Contains("D") AndAlso lastMove.Contains("D") Then
+            ElseIf newMove.Contains("D") AndAlso lastMove.Contains("D") Then
                 AddToScramble()
             Else
-                Dim n As Notations = CType(System.Enum.Parse(GetType(Notations), itm), Notations)
+                Dim n As Notations = CType(System.Enum.Parse(GetType(Notations), newMove), Notations)
                 scramble.Add(n)
             End If
         Else
-            Dim n As Notations = CType(System.Enum.Parse(GetType(Notations), itm), Notations)
+            Dim n As Notations = CType(System.Enum.Parse(GetType(Notations), newMove), Notations)
             scramble.Add(n)
         End If
 
