@@ -77,12 +77,10 @@ Public Class Scrambler
             ElseIf newMove.Contains("D") AndAlso lastMove.Contains("D") Then
                 AddToScramble()
             Else
-                Dim n As Notations = CType(System.Enum.Parse(GetType(Notations), newMove), Notations)
-                scramble.Add(n)
+                scramble.Add(CType(System.Enum.Parse(GetType(Notations), newMove), Notations))
             End If
         Else
-            Dim n As Notations = CType(System.Enum.Parse(GetType(Notations), newMove), Notations)
-            scramble.Add(n)
+            scramble.Add(CType(System.Enum.Parse(GetType(Notations), newMove), Notations))
         End If
 
     End Sub
